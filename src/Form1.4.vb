@@ -152,7 +152,7 @@ Partial Public Class Form1
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click
         TextEditor.SelectAll()
     End Sub
-    Private Sub StatusBarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StatusBarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusBarToolStripMenuItem.Click
         StatusBarToolStripMenuItem.Checked = Not StatusBarToolStripMenuItem.Checked
         StatusStrip1.Visible = StatusBarToolStripMenuItem.Checked
         SetTabControlSize()
@@ -165,7 +165,7 @@ Partial Public Class Form1
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "StatusBar", "0", Microsoft.Win32.RegistryValueKind.DWord)
         End If
     End Sub
-    Private Sub TextEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextEditorToolStripMenuItem.Click
         TextEditorToolStripMenuItem.Checked = Not TextEditorToolStripMenuItem.Checked
         TextEditor.Visible = TextEditorToolStripMenuItem.Checked
         SetTabControlSize()
@@ -193,7 +193,7 @@ Partial Public Class Form1
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         AboutBox.Show()
     End Sub
-    Private Sub DevModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DevModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DevModeToolStripMenuItem1.Click
         DevModeToolStripMenuItem1.Checked = Not DevModeToolStripMenuItem1.Checked
         DevEditor.Visible = DevModeToolStripMenuItem1.Checked
         DevEditor.ScrollToCaret()

@@ -4,6 +4,65 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Dim Landscape, Go, TopSet, LeftSet, ReloadBtn As Boolean
+    Dim lastBtnText As String
+    Friend ImgEditor As String
+    Dim HoldLeft, HoldTop, OffLeft, OffTop, Xpos, Ypos As Integer
+    Dim fs As FileStream
+    Dim msg, title, string1 As String
+    Dim style As MsgBoxStyle
+    Dim response As MsgBoxResult
+    Dim Selected As New Control
+
+    ''' <summary>
+    ''' Sets the project folders and restores the editor, window, orientation and view options
+    ''' kept under HKCU\Software\TTPod Skin Editor.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        projectDir = Path.Combine(Path.GetTempPath(), Application.ProductName, "project")
+        tempDir = Path.Combine(Path.GetTempPath(), Application.ProductName, "temp")
+        ImgEditor = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "Editor", Nothing)
+        If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "RunAsMaximized", Nothing) = "1" Then
+            Me.WindowState = FormWindowState.Maximized
+        End If
+        Landscape = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "Landscape", Nothing) = "1"
+        If Landscape Then Rotate.Text = ChrW(&H21BB) Else Rotate.Text = ChrW(&H21BA)
+        StatusBarToolStripMenuItem.Checked = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "StatusBar", Nothing) <> "0"
+        StatusStrip1.Visible = StatusBarToolStripMenuItem.Checked
+        TextEditorToolStripMenuItem.Checked = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "TextEditor", Nothing) <> "0"
+        TextEditor.Visible = TextEditorToolStripMenuItem.Checked
+        DevModeToolStripMenuItem1.Checked = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "DevMode", Nothing) = "1"
+        DevEditor.Visible = DevModeToolStripMenuItem1.Checked
+        elementVisibility()
+        SetTabControlSize()
+    End Sub
+
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If TabControl IsNot Nothing Then SetTabControlSize()
+    End Sub
+
+    ''' <summary>
+    ''' Shows each imageN.bmp of the project in PictureBoxN. The files are read through a stream,
+    ''' as in changeBitmap, so they stay free for the bitmap editor and 7za.
+    ''' </summary>
+    Private Sub LoadImages()
+        For i As Integer = 1 To 84
+            If File.Exists(projectDir & "\image" & i & ".bmp") Then
+                fs = New FileStream(projectDir & "\image" & i & ".bmp", FileMode.Open, FileAccess.Read)
+                CType(TabPage1.Controls("PictureBox" & i), PictureBox).Image = System.Drawing.Bitmap.FromStream(fs)
+                fs.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the portrait control bar (PictureBox19) or the landscape background (PictureBox18).
+    ''' </summary>
+    Private Sub elementVisibility()
+        PictureBox19.Visible = Not Landscape
+        PictureBox18.Visible = Landscape
+    End Sub
+
     Private Sub obj1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseMove, PictureBox9.MouseMove, PictureBox8.MouseMove, PictureBox7.MouseMove, PictureBox6.MouseMove, PictureBox5.MouseMove, PictureBox4.MouseMove, PictureBox3.MouseMove, PictureBox2.MouseMove, PictureBox1.MouseMove, PictureBox11.MouseMove, PictureBox12.MouseMove, PictureBox13.MouseMove, PictureBox14.MouseMove, PictureBox15.MouseMove, PictureBox16.MouseMove, PictureBox17.MouseMove, PictureBox26.MouseMove, PictureBox27.MouseMove, PictureBox28.MouseMove, PictureBox29.MouseMove, PictureBox30.MouseMove, PictureBox31.MouseMove, PictureBox32.MouseMove, PictureBox33.MouseMove, PictureBox34.MouseMove, PictureBox35.MouseMove, PictureBox36.MouseMove, PictureBox37.MouseMove, PictureBox38.MouseMove, PictureBox39.MouseMove, PictureBox40.MouseMove, PictureBox41.MouseMove, PictureBox42.MouseMove, PictureBox43.MouseMove, PictureBox44.MouseMove, PictureBox45.MouseMove, PictureBox46.MouseMove, PictureBox47.MouseMove, PictureBox48.MouseMove, PictureBox49.MouseMove, PictureBox50.MouseMove, PictureBox51.MouseMove, PictureBox52.MouseMove, PictureBox53.MouseMove, PictureBox54.MouseMove, PictureBox55.MouseMove, PictureBox56.MouseMove, PictureBox57.MouseMove, PictureBox58.MouseMove, PictureBox59.MouseMove, PictureBox60.MouseMove, PictureBox61.MouseMove, PictureBox62.MouseMove, PictureBox63.MouseMove, PictureBox64.MouseMove, PictureBox65.MouseMove, PictureBox66.MouseMove, PictureBox67.MouseMove, PictureBox68.MouseMove, PictureBox69.MouseMove, PictureBox70.MouseMove, PictureBox71.MouseMove, PictureBox72.MouseMove, PictureBox73.MouseMove, PictureBox74.MouseMove, PictureBox75.MouseMove, PictureBox76.MouseMove, PictureBox77.MouseMove, PictureBox78.MouseMove, PictureBox79.MouseMove, PictureBox80.MouseMove, PictureBox81.MouseMove, PictureBox82.MouseMove, PictureBox83.MouseMove, PictureBox84.MouseMove
         string1 = sender.Name
         If Go = True Then
