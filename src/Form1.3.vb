@@ -7,7 +7,7 @@ Partial Public Class Form1
     Dim projectDir As String
     Dim tempDir As String
     Dim projectName As String
-    Dim saveFileDialog1 As SaveFileDialog
+    Dim saveFileDialog1 As New SaveFileDialog
     Dim savedAs As String
     Dim opened As String
 
@@ -70,6 +70,7 @@ Partial Public Class Form1
                                 i = True
                             Else
                                 i = False
+                                Exit For
                             End If
                         Next objItem
                         lngX = lngX + 0.1
@@ -127,6 +128,7 @@ Partial Public Class Form1
                         i = True
                     Else
                         i = False
+                        Exit For
                     End If
                 Next objItem
                 lngX = lngX + 0.1
@@ -208,6 +210,7 @@ Partial Public Class Form1
                                 i = True
                             Else
                                 i = False
+                                Exit For
                             End If
                         Next objItem
                         lngX = lngX + 0.1

@@ -419,7 +419,7 @@ Partial Public Class Form1
                         If pTimer < 100 Then ToolStripProgressBar1.Increment(pTimer)
                     End While
                     If File.Exists(FileName) Then File.Delete(FileName)
-                    File.Copy(tempDir & "\temp.7z", FileName, True)
+                    File.Copy(tempDir & "\" & Path.GetFileNameWithoutExtension(saveFileDialog1.FileName) & ".7z", FileName, True)
                     Directory.Delete(tempDir, True)
                     ToolStripProgressBar1.Visible = False
                     projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
