@@ -225,6 +225,7 @@ Partial Public Class Form1
                     Next
                     File.Delete(Application.StartupPath & "\" & Path.GetFileName(FileName))
                     File.Delete(Application.StartupPath & "\bmconv.exe")
+                    LoadImages()
                     Cursor = Cursors.Default
             End Select
         End If
