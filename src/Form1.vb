@@ -135,6 +135,20 @@ Partial Public Class Form1
             End Try
         End If
     End Sub
+    ''' <summary>
+    ''' Pressing on a preview image starts a drag (see obj1_MouseMove).
+    ''' </summary>
+    Private Sub obj1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseDown, PictureBox9.MouseDown, PictureBox8.MouseDown, PictureBox7.MouseDown, PictureBox6.MouseDown, PictureBox5.MouseDown, PictureBox4.MouseDown, PictureBox3.MouseDown, PictureBox2.MouseDown, PictureBox1.MouseDown, PictureBox11.MouseDown, PictureBox12.MouseDown, PictureBox13.MouseDown, PictureBox14.MouseDown, PictureBox15.MouseDown, PictureBox16.MouseDown, PictureBox17.MouseDown, PictureBox26.MouseDown, PictureBox27.MouseDown, PictureBox28.MouseDown, PictureBox29.MouseDown, PictureBox30.MouseDown, PictureBox31.MouseDown, PictureBox32.MouseDown, PictureBox33.MouseDown, PictureBox34.MouseDown, PictureBox35.MouseDown, PictureBox36.MouseDown, PictureBox37.MouseDown, PictureBox38.MouseDown, PictureBox39.MouseDown, PictureBox40.MouseDown, PictureBox41.MouseDown, PictureBox42.MouseDown, PictureBox43.MouseDown, PictureBox44.MouseDown, PictureBox45.MouseDown, PictureBox46.MouseDown, PictureBox47.MouseDown, PictureBox48.MouseDown, PictureBox49.MouseDown, PictureBox50.MouseDown, PictureBox51.MouseDown, PictureBox52.MouseDown, PictureBox53.MouseDown, PictureBox54.MouseDown, PictureBox55.MouseDown, PictureBox56.MouseDown, PictureBox57.MouseDown, PictureBox58.MouseDown, PictureBox59.MouseDown, PictureBox60.MouseDown, PictureBox61.MouseDown, PictureBox62.MouseDown, PictureBox63.MouseDown, PictureBox64.MouseDown, PictureBox65.MouseDown, PictureBox66.MouseDown, PictureBox67.MouseDown, PictureBox68.MouseDown, PictureBox69.MouseDown, PictureBox70.MouseDown, PictureBox71.MouseDown, PictureBox72.MouseDown, PictureBox73.MouseDown, PictureBox74.MouseDown, PictureBox75.MouseDown, PictureBox76.MouseDown, PictureBox77.MouseDown, PictureBox78.MouseDown, PictureBox79.MouseDown, PictureBox80.MouseDown, PictureBox81.MouseDown, PictureBox82.MouseDown, PictureBox83.MouseDown, PictureBox84.MouseDown
+        Go = True
+    End Sub
+    ''' <summary>
+    ''' Releasing ends the drag and clears the grab offset, so the next drag takes its own.
+    ''' </summary>
+    Private Sub obj1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseUp, PictureBox9.MouseUp, PictureBox8.MouseUp, PictureBox7.MouseUp, PictureBox6.MouseUp, PictureBox5.MouseUp, PictureBox4.MouseUp, PictureBox3.MouseUp, PictureBox2.MouseUp, PictureBox1.MouseUp, PictureBox11.MouseUp, PictureBox12.MouseUp, PictureBox13.MouseUp, PictureBox14.MouseUp, PictureBox15.MouseUp, PictureBox16.MouseUp, PictureBox17.MouseUp, PictureBox26.MouseUp, PictureBox27.MouseUp, PictureBox28.MouseUp, PictureBox29.MouseUp, PictureBox30.MouseUp, PictureBox31.MouseUp, PictureBox32.MouseUp, PictureBox33.MouseUp, PictureBox34.MouseUp, PictureBox35.MouseUp, PictureBox36.MouseUp, PictureBox37.MouseUp, PictureBox38.MouseUp, PictureBox39.MouseUp, PictureBox40.MouseUp, PictureBox41.MouseUp, PictureBox42.MouseUp, PictureBox43.MouseUp, PictureBox44.MouseUp, PictureBox45.MouseUp, PictureBox46.MouseUp, PictureBox47.MouseUp, PictureBox48.MouseUp, PictureBox49.MouseUp, PictureBox50.MouseUp, PictureBox51.MouseUp, PictureBox52.MouseUp, PictureBox53.MouseUp, PictureBox54.MouseUp, PictureBox55.MouseUp, PictureBox56.MouseUp, PictureBox57.MouseUp, PictureBox58.MouseUp, PictureBox59.MouseUp, PictureBox60.MouseUp, PictureBox61.MouseUp, PictureBox62.MouseUp, PictureBox63.MouseUp, PictureBox64.MouseUp, PictureBox65.MouseUp, PictureBox66.MouseUp, PictureBox67.MouseUp, PictureBox68.MouseUp, PictureBox69.MouseUp, PictureBox70.MouseUp, PictureBox71.MouseUp, PictureBox72.MouseUp, PictureBox73.MouseUp, PictureBox74.MouseUp, PictureBox75.MouseUp, PictureBox76.MouseUp, PictureBox77.MouseUp, PictureBox78.MouseUp, PictureBox79.MouseUp, PictureBox80.MouseUp, PictureBox81.MouseUp, PictureBox82.MouseUp, PictureBox83.MouseUp, PictureBox84.MouseUp
+        Go = False
+        TopSet = False
+        LeftSet = False
+    End Sub
     Private Sub PlayingBg_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ToolStripStatusLabel4.Text = "" 'obsolete
         ToolStripStatusLabel5.Text = "" 'obsolete
@@ -145,6 +159,10 @@ Partial Public Class Form1
     End Sub
     Private Sub Redo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Redo.Click
         TextEditor.Undo()
+    End Sub
+
+    Private Sub Copy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Copy.Click
+        TextEditor.Copy()
     End Sub
 
     Private Sub SelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAll.Click
@@ -216,7 +234,7 @@ Partial Public Class Form1
                     ' The index is compared with the number in the file name, so image12.bmp
                     ' matches index 12. Every matching file is opened in the editor.
                     Case Replace(Path.GetFileNameWithoutExtension(bmpFile), "image", "")
-                        Process.Start("""" & ImgEditor & """", """" & bmpFile & """")
+                        Process.Start(ImgEditor, """" & bmpFile & """")
                 End Select
             Next
         Else
