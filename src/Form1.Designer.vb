@@ -933,6 +933,8 @@ Partial Class Form1
         '
         Me.TextEditor.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TextEditor.ContextMenuStrip = Me.ContextMenuStrip1
+        'Mono gives a TextBox a menu of its own, which would hide ContextMenuStrip1.
+        Me.TextEditor.ContextMenu = Nothing
         Me.TextEditor.Enabled = False
         Me.TextEditor.Font = New System.Drawing.Font("Courier New", 9.0!)
         Me.TextEditor.Location = New System.Drawing.Point(496, 27)

@@ -105,13 +105,17 @@ Public Class EditingTests
     End Sub
 
     <Fact>
-    Public Sub ContextMenuCopiesTheSelection()
+    Public Sub SelectAllAndCopyActOnTheText()
         Using form = ShownForm()
-            form.TextEditor.Enabled = True
+            form.NewToolStripMenuItem.PerformClick()
             form.TextEditor.Text = "Position 1 2 3 4"
+            form.SelectAllToolStripMenuItem.PerformClick()
+            Assert.Equal(16, form.TextEditor.SelectionLength)
             form.TextEditor.Select(9, 3)
             form.Copy.PerformClick()
             Assert.Equal("1 2", Clipboard.GetText())
+            form.SelectAll.PerformClick()
+            Assert.Equal(16, form.TextEditor.SelectionLength)
         End Using
     End Sub
 End Class
