@@ -2,13 +2,10 @@ Imports System.Drawing
 Imports System.Threading.Tasks
 
 Public Class BitmapTests
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "ttpod-tests")
-    Private ReadOnly projectDir As String = Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "project")
 
     Public Sub New()
         ClearRegistry()
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Directory.CreateDirectory(folder)
+        ClearTestFolder()
     End Sub
 
     ' The program runs bmconv in its own folder, which is its working folder; under the test host
@@ -43,15 +40,15 @@ Public Class BitmapTests
 
     <Fact>
     Public Sub ExportedBitmapsComeBackByImport()
-        Dim mbm = Path.Combine(folder, "skin.mbm")
-        Dim configuration = Path.Combine(folder, "skin.skn")
+        Dim mbm = Path.Combine(TestFolder, "skin.mbm")
+        Dim configuration = Path.Combine(TestFolder, "skin.skn")
         InProgramFolder(
             Sub()
                 Using form = ShownForm()
                     form.NewToolStripMenuItem.PerformClick()
                     Using marked As New Bitmap(5, 6)
                         marked.SetPixel(2, 3, Color.Red)
-                        marked.Save(Path.Combine(projectDir, "image19.bmp"), Imaging.ImageFormat.Bmp)
+                        marked.Save(Path.Combine(ProjectDir, "image19.bmp"), Imaging.ImageFormat.Bmp)
                     End Using
                     File.WriteAllText(configuration, form.TextEditor.Text)
                     CloseConverterWhenItRuns()
@@ -61,17 +58,17 @@ Public Class BitmapTests
                     End Using
                     Assert.True(New FileInfo(mbm).Length > 84 * 16 * 16 * 3)
                     Assert.Empty(Directory.GetFiles(Application.StartupPath).Where(Function(f) f.EndsWith(".bmp") OrElse f.EndsWith("bmconv.exe")))
-                    Assert.False(Directory.Exists(Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "temp")))
+                    Assert.False(Directory.Exists(TempDir))
                 End Using
                 Using form = ShownForm()
                     Using New Dialogs(configuration)
                         form.OpenToolStripMenuItem.PerformClick()
                     End Using
-                    Assert.Empty(Directory.GetFiles(projectDir, "*.bmp"))
+                    Assert.Empty(Directory.GetFiles(ProjectDir, "*.bmp"))
                     Using New Dialogs(mbm)
                         form.ImportBitmapsToolStripMenuItem.PerformClick()
                     End Using
-                    Assert.Equal(84, Directory.GetFiles(projectDir, "image*.bmp").Length)
+                    Assert.Equal(84, Directory.GetFiles(ProjectDir, "image*.bmp").Length)
                     Assert.Equal(New Size(5, 6), form.PictureBox19.Image.Size)
                     Assert.Equal(Color.Red.ToArgb(), CType(form.PictureBox19.Image, Bitmap).GetPixel(2, 3).ToArgb())
                     Assert.Equal(New Size(320, 240), form.PictureBox18.Image.Size)
@@ -82,19 +79,19 @@ Public Class BitmapTests
     <Fact>
     Public Sub ImportCopiesBitmapsAndReportsANameTheProjectHolds()
         Using bitmap As New Bitmap(9, 4)
-            bitmap.Save(Path.Combine(folder, "image84.bmp"), Imaging.ImageFormat.Bmp)
-            bitmap.Save(Path.Combine(folder, "image1.bmp"), Imaging.ImageFormat.Bmp)
-            bitmap.Save(Path.Combine(folder, "extra.bmp"), Imaging.ImageFormat.Bmp)
+            bitmap.Save(Path.Combine(TestFolder, "image84.bmp"), Imaging.ImageFormat.Bmp)
+            bitmap.Save(Path.Combine(TestFolder, "image1.bmp"), Imaging.ImageFormat.Bmp)
+            bitmap.Save(Path.Combine(TestFolder, "extra.bmp"), Imaging.ImageFormat.Bmp)
         End Using
         Using form = ShownForm()
             form.NewToolStripMenuItem.PerformClick()
-            Using New Dialogs("""" & Path.Combine(folder, "image84.bmp") & """ """ & Path.Combine(folder, "extra.bmp") & """")
+            Using New Dialogs("""" & Path.Combine(TestFolder, "image84.bmp") & """ """ & Path.Combine(TestFolder, "extra.bmp") & """")
                 form.ImportBitmapsToolStripMenuItem.PerformClick()
             End Using
-            Assert.True(File.Exists(Path.Combine(projectDir, "extra.bmp")))
+            Assert.True(File.Exists(Path.Combine(ProjectDir, "extra.bmp")))
             Assert.Equal(New Size(9, 4), form.PictureBox84.Image.Size)
 
-            Using dialogs As New Dialogs(Path.Combine(folder, "image1.bmp"), "OK")
+            Using dialogs As New Dialogs(Path.Combine(TestFolder, "image1.bmp"), "OK")
                 form.ImportBitmapsToolStripMenuItem.PerformClick()
                 Assert.Single(dialogs.Messages)
             End Using

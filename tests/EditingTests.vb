@@ -3,12 +3,10 @@ Imports System.Reflection
 Imports Microsoft.Win32
 
 Public Class EditingTests
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "ttpod-tests")
 
     Public Sub New()
         ClearRegistry()
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Directory.CreateDirectory(folder)
+        ClearTestFolder()
     End Sub
 
     ' Moves the pointer: X then hands a move to the control under it, or to the one that holds the mouse.
@@ -78,11 +76,11 @@ Public Class EditingTests
 
     <Fact>
     Public Sub EditorOpensTheChosenBitmapAndF5ShowsTheChange()
-        Dim edited = Path.Combine(folder, "edited.bmp")
+        Dim edited = Path.Combine(TestFolder, "edited.bmp")
         Using bitmap As New Bitmap(11, 7)
             bitmap.Save(edited, Imaging.ImageFormat.Bmp)
         End Using
-        Dim editor = Path.Combine(folder, "editor")
+        Dim editor = Path.Combine(TestFolder, "editor")
         File.WriteAllText(editor, "#!/bin/sh" & vbLf & "cp """ & edited & """ ""$1""" & vbLf)
         Process.Start("chmod", "+x """ & editor & """").WaitForExit()
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" & KeyPath, "Editor", editor)
@@ -91,7 +89,7 @@ Public Class EditingTests
             Dim caption = form.Rotate.Text
             form.BmpCombo.SelectedIndex = 3
             Assert.Equal("F5", form.Rotate.Text)
-            Dim target = Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "project", "image3.bmp")
+            Dim target = Path.Combine(ProjectDir, "image3.bmp")
             For tries = 1 To 100
                 If New FileInfo(target).Length = New FileInfo(edited).Length Then Exit For
                 Threading.Thread.Sleep(50)

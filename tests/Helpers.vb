@@ -7,9 +7,19 @@ Imports Microsoft.Win32
 ''' </summary>
 Module Helpers
     Public Const KeyPath As String = "Software\TTPod Skin Editor"
+    ' The test's own files.
+    Public ReadOnly TestFolder As String = Path.Combine(Path.GetTempPath(), "ttpod-tests")
+    ' The program's project and extraction folders (Form1_Load).
+    Public ReadOnly ProjectDir As String = Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "project")
+    Public ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "temp")
 
     Public Sub ClearRegistry()
         Registry.CurrentUser.DeleteSubKeyTree(KeyPath, False)
+    End Sub
+
+    Public Sub ClearTestFolder()
+        If Directory.Exists(TestFolder) Then Directory.Delete(TestFolder, True)
+        Directory.CreateDirectory(TestFolder)
     End Sub
 
     Public Function RegistryValue(name As String) As Object

@@ -1,17 +1,11 @@
 Imports Microsoft.Win32
 
 Public Class ProjectTests
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "ttpod-tests")
 
     Public Sub New()
         ClearRegistry()
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Directory.CreateDirectory(folder)
+        ClearTestFolder()
     End Sub
-
-    Private Function ProjectDir() As String
-        Return Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "project")
-    End Function
 
     Private Function ArchivedText(archive As String) As String
         Dim info As New ProcessStartInfo("7za", "x -so """ & archive & """ skin.ini") With {.UseShellExecute = False, .RedirectStandardOutput = True}
@@ -26,7 +20,7 @@ Public Class ProjectTests
             form.NewToolStripMenuItem.PerformClick()
             Assert.Equal("untitled - TTPod Skin Editor", form.Text)
             Assert.StartsWith("TTPodMain {", form.TextEditor.Text)
-            Assert.Equal(File.ReadAllText(Path.Combine(ProjectDir(), "skin.ini")), form.TextEditor.Text)
+            Assert.Equal(File.ReadAllText(Path.Combine(ProjectDir, "skin.ini")), form.TextEditor.Text)
             Assert.Equal(84, form.BmpCombo.Items.Count)
             Assert.NotNull(form.PictureBox1.Image)
             Assert.NotNull(form.PictureBox83.Image)
@@ -34,7 +28,7 @@ Public Class ProjectTests
             ' The template's FlipOpen Analyzer block.
             Assert.Equal(New Drawing.Rectangle(form.PictureBox19.Left + 20, form.PictureBox19.Top + 20, 200, 100), form.PictureBox72.Bounds)
             Assert.DoesNotContain("ERROR", form.DevEditor.Text)
-            Assert.False(Directory.Exists(Path.Combine(Path.GetTempPath(), "TTPod Skin Editor", "temp")))
+            Assert.False(Directory.Exists(TempDir))
         End Using
     End Sub
 
@@ -43,7 +37,7 @@ Public Class ProjectTests
         Using form = ShownForm()
             form.NewToolStripMenuItem.PerformClick()
             Dim bitmap As New Drawing.Bitmap(7, 3)
-            bitmap.Save(Path.Combine(ProjectDir(), "image76.bmp"), Drawing.Imaging.ImageFormat.Bmp)
+            bitmap.Save(Path.Combine(ProjectDir, "image76.bmp"), Drawing.Imaging.ImageFormat.Bmp)
             Dim portraitSlider = form.PictureBox36.Bounds
 
             form.Rotate.PerformClick()
@@ -64,7 +58,7 @@ Public Class ProjectTests
 
     <Fact>
     Public Sub SaveAsProjectSaveAndOpenGoThroughA7zArchive()
-        Dim archive = Path.Combine(folder, "mine.ttproj")
+        Dim archive = Path.Combine(TestFolder, "mine.ttproj")
         Using form = ShownForm()
             form.NewToolStripMenuItem.PerformClick()
             Using New Dialogs(archive)
@@ -90,7 +84,7 @@ Public Class ProjectTests
 
     <Fact>
     Public Sub SaveAsConfigurationWritesTheTextAloneAndOpenShowsIt()
-        Dim configuration = Path.Combine(folder, "mine.skn")
+        Dim configuration = Path.Combine(TestFolder, "mine.skn")
         Using form = ShownForm()
             form.NewToolStripMenuItem.PerformClick()
             form.TextEditor.Text &= "# mine"
@@ -109,7 +103,7 @@ Public Class ProjectTests
 
     <Fact>
     Public Sub UnknownFileTypeIsRefused()
-        Dim other = Path.Combine(folder, "other.abc")
+        Dim other = Path.Combine(TestFolder, "other.abc")
         File.WriteAllText(other, "text")
         Using form = ShownForm()
             Using dialogs As New Dialogs(other, "OK", "Cancel")
