@@ -115,7 +115,7 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
-    Public Sub NewWithChangesAsksAndCancelKeepsTheProject()
+    Public Sub NewWithChangesOffersToSaveThem()
         Using form = ShownForm()
             form.NewToolStripMenuItem.PerformClick()
             form.TextEditor.Text = "kept"
@@ -124,6 +124,12 @@ Public Class ProjectTests
                 Assert.Equal({"Save changes to untitled?"}, dialogs.Messages)
             End Using
             Assert.Equal("kept", form.TextEditor.Text)
+            Using New Dialogs("Yes", Path.Combine(TestFolder, "kept.skn"))
+                form.NewToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal("kept", File.ReadAllText(Path.Combine(TestFolder, "kept.skn")))
+            Assert.StartsWith("TTPodMain {", form.TextEditor.Text)
+            form.TextEditor.Text = "dropped"
             Using New Dialogs("No")
                 form.NewToolStripMenuItem.PerformClick()
             End Using
