@@ -38,7 +38,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If TabControl IsNot Nothing Then SetTabControlSize()
+        SetTabControlSize()
     End Sub
 
     ''' <summary>
