@@ -47,8 +47,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub LoadImages()
         For i As Integer = 1 To 84
-            If File.Exists(projectDir & "\image" & i & ".bmp") Then
-                fs = New FileStream(projectDir & "\image" & i & ".bmp", FileMode.Open, FileAccess.Read)
+            Dim bmpFile As String = projectDir & "\image" & i & ".bmp"
+            If File.Exists(bmpFile) Then
+                fs = New FileStream(bmpFile, FileMode.Open, FileAccess.Read)
                 CType(TabPage1.Controls("PictureBox" & i), PictureBox).Image = System.Drawing.Bitmap.FromStream(fs)
                 fs.Close()
             End If
