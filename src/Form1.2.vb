@@ -90,12 +90,11 @@ Partial Public Class Form1
                                 Dim Position_Search = InStr(Vol_Cut, posKey)
                                 If Position_Search Then
 
-                                    ' This cut starts just after "Position " (9 chars) and stops
-                                    ' two characters before the end of the block body. The
-                                    ' Position line must end with a line break inside that span;
-                                    ' otherwise the next IndexOf gives -1, Substring throws, and
-                                    ' the catch ends the pass.
-                                    Dim Pos_Cut = Vol_Cut.Substring(Position_Search + Len(posKey) - 1, (Vol_Cut.Length - Position_Search) - Len(posKey) - 1)
+                                    ' This cut starts just after "Position " (9 chars) and runs
+                                    ' to the end of the block body. The Position line must end
+                                    ' with a line break; otherwise the next IndexOf gives -1,
+                                    ' Substring throws, and the catch ends the pass.
+                                    Dim Pos_Cut = Vol_Cut.Substring(Position_Search + Len(posKey) - 1, (Vol_Cut.Length - Position_Search) - Len(posKey) + 1)
 
 
                                     Dim Data As String = Pos_Cut.Substring(0, Pos_Cut.IndexOf(Environment.NewLine))

@@ -52,6 +52,9 @@ Public Class MainWindowTests
                 Assert.Equal(New Drawing.Rectangle(12 + form.PictureBox19.Left, 34 + form.PictureBox19.Top, 56, 78), box.Bounds)
             Next
             Assert.Contains("[12 34 56 78]" & NL & "[X=12] [Y=34]", form.DevEditor.Text)
+            ' The Position line right before the block's closing brace.
+            form.TextEditor.Text = "TTPodMain {" & NL & "FlipOpen {" & NL & "Volume {" & NL & "Position 9 8 7 6" & NL & "}" & NL & "}" & NL & "}"
+            Assert.Equal(New Drawing.Rectangle(9 + form.PictureBox19.Left, 8 + form.PictureBox19.Top, 7, 6), form.PictureBox74.Bounds)
         End Using
     End Sub
 
