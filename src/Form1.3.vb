@@ -100,7 +100,7 @@ Partial Public Class Form1
                     project = False
                 Case Else
                     MsgBox("Unknown file type.", MsgBoxStyle.Exclamation, Application.ProductName)
-                    openFileDialog1.ShowDialog()
+                    OpenToolStripMenuItem_Click(sender, e)
             End Select
         End If
     End Sub

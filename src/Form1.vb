@@ -311,13 +311,14 @@ Partial Public Class Form1
             ToolStripProgressBar1.Visible = True
             LoadImages() 'Load them back
             ToolStripProgressBar1.Visible = False
+            ' changeBitmap opens the image files with FileMode.Open and throws if they are
+            ' missing, so it runs only when setup succeeded.
+            changeBitmap()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             DevEditor.AppendText("ERROR: " & ex.Message & Environment.NewLine & Environment.NewLine)
         Finally
-            ' These run even when setup failed. changeBitmap opens the image files with
-            ' FileMode.Open and throws if they are missing.
-            changeBitmap()
+            ' This runs even when setup failed.
             placeBitmaps()
         End Try
     End Sub
@@ -450,7 +451,7 @@ Partial Public Class Form1
                     projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
                 Else
                     MsgBox("Unknown file type.", MsgBoxStyle.Exclamation, Application.ProductName)
-                    saveFileDialog1.ShowDialog()
+                    SaveAs()
                 End If
             End Try
         End If

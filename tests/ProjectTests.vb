@@ -102,7 +102,7 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
-    Public Sub UnknownFileTypeIsRefused()
+    Public Sub UnknownFileTypeIsRefusedAndAskedAgain()
         Dim other = Path.Combine(TestFolder, "other.abc")
         File.WriteAllText(other, "text")
         Using form = ShownForm()
@@ -112,6 +112,34 @@ Public Class ProjectTests
             End Using
             Assert.Equal("", form.TextEditor.Text)
         End Using
+        Using form = ShownForm()
+            form.NewToolStripMenuItem.PerformClick()
+            Dim configuration = Path.Combine(TestFolder, "mine.skn")
+            Using dialogs As New Dialogs(Path.Combine(TestFolder, "mine.abc"), "OK", configuration)
+                form.SaveAsToolStripMenuItem.PerformClick()
+                Assert.Equal({"Unknown file type."}, dialogs.Messages)
+            End Using
+            Assert.Equal(form.TextEditor.Text, File.ReadAllText(configuration))
+            Assert.Equal(configuration & " - TTPod Skin Editor", form.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewThatCannotSetUpTheProjectSaysWhyAndCarriesOn()
+        Directory.CreateDirectory(Path.GetDirectoryName(ProjectDir))
+        If Directory.Exists(ProjectDir) Then Directory.Delete(ProjectDir, True)
+        File.WriteAllText(ProjectDir, "in the way")
+        Try
+            Using form = ShownForm()
+                Using dialogs As New Dialogs("OK")
+                    form.NewToolStripMenuItem.PerformClick()
+                    Assert.Single(dialogs.Messages)
+                End Using
+                Assert.False(form.TextEditor.Enabled)
+            End Using
+        Finally
+            File.Delete(ProjectDir)
+        End Try
     End Sub
 
     <Fact>
