@@ -24,7 +24,7 @@ Partial Public Class Form1
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         Dim myStream As Stream = Nothing
         Dim openFileDialog1 As New OpenFileDialog()
-        openFileDialog1.InitialDirectory = Environment.SpecialFolder.MyDocuments
+        openFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         openFileDialog1.Filter = "TTPod skin project (*.ttproj)|*.ttproj|TTPod skin configuration files (*.skn)|*.skn|All files (*.*)|*.*"
         openFileDialog1.FilterIndex = 1
         openFileDialog1.RestoreDirectory = True
@@ -115,7 +115,7 @@ Partial Public Class Form1
             Stream.Write(My.Resources._7za, 0, My.Resources._7za.Length)
             Stream.Close()
             ToolStripProgressBar1.Visible = True
-            File.Copy(FileName & ".ttproj", (tempDir & "\temp.7z"), True)
+            File.Copy(savedAs, (tempDir & "\temp.7z"), True)
             Shell(Chr(34) & tempDir & "\7za.exe" & Chr(34) & " u -t7z -mx9 -y -mm=Deflate -mx9 -mfb=128 -mpass=10 " & Chr(34) & tempDir & "\temp.7z" & Chr(34) & " " & Chr(34) & projectDir & "\*" & Chr(34))
             Dim processes, objWMIService, objItem, lngX, i
             i = False
@@ -136,10 +136,10 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Increment(lngX)
                 End If
             End While
-            If File.Exists(FileName & ".ttproj") Then
-                File.Delete(FileName & ".ttproj")
+            If File.Exists(savedAs) Then
+                File.Delete(savedAs)
             End If
-            File.Copy(tempDir & "\temp.7z", FileName & ".ttproj", True)
+            File.Copy(tempDir & "\temp.7z", savedAs, True)
             Directory.Delete(tempDir, True)
             ToolStripProgressBar1.Visible = False
             projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
@@ -156,7 +156,7 @@ Partial Public Class Form1
     Private Sub ImportBitmapsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportBitmapsToolStripMenuItem.Click
         Dim myStream As Stream = Nothing
         Dim openFileDialog1 As New OpenFileDialog()
-        openFileDialog1.InitialDirectory = Environment.SpecialFolder.MyDocuments
+        openFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         openFileDialog1.Filter = "Bitmap files (*.bmp)|*.bmp|Multibitmap file (*.mbm)|*.mbm"
         openFileDialog1.FilterIndex = 1
         openFileDialog1.RestoreDirectory = True
@@ -197,6 +197,7 @@ Partial Public Class Form1
                     lngX = 0
                     File.Copy(FileName, Application.StartupPath & "\" & Path.GetFileName(FileName), True)
                     Try
+                        ChDir(Application.StartupPath)
                         Shell("bmconv.exe /u " & Chr(34) & Path.GetFileName(FileName) & Chr(34) & " image0.bmp image1.bmp image2.bmp image3.bmp image4.bmp image5.bmp image6.bmp image7.bmp image8.bmp image9.bmp image10.bmp image11.bmp image12.bmp image13.bmp image14.bmp image15.bmp image16.bmp image17.bmp image18.bmp image19.bmp image20.bmp image21.bmp image22.bmp image23.bmp image24.bmp image25.bmp image26.bmp image27.bmp image28.bmp image29.bmp image30.bmp image31.bmp image32.bmp image33.bmp image34.bmp image35.bmp image36.bmp image37.bmp image38.bmp image39.bmp image40.bmp image41.bmp image42.bmp image43.bmp image44.bmp image45.bmp image46.bmp image47.bmp image48.bmp image49.bmp image50.bmp image51.bmp image52.bmp image53.bmp image54.bmp image55.bmp image56.bmp image57.bmp image58.bmp image59.bmp image60.bmp image61.bmp image62.bmp image63.bmp image64.bmp image65.bmp image66.bmp image67.bmp image68.bmp image69.bmp image70.bmp image71.bmp image72.bmp image73.bmp image74.bmp image75.bmp image76.bmp image77.bmp image78.bmp image79.bmp image80.bmp image81.bmp image82.bmp image83.bmp")
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -220,7 +221,7 @@ Partial Public Class Form1
                     End While
                     For Each bmpFile As String In Directory.GetFiles(Application.StartupPath, "*.bmp")
                         If File.Exists(bmpFile) = True Then
-                            File.Move(bmpFile, projectDir & "\" & Path.GetFileName(bmpFile))
+                            My.Computer.FileSystem.MoveFile(bmpFile, projectDir & "\" & Path.GetFileName(bmpFile), True)
                         End If
                     Next
                     File.Delete(Application.StartupPath & "\" & Path.GetFileName(FileName))

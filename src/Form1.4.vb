@@ -59,7 +59,8 @@ Partial Public Class Form1
                 ' their order in skin.mbm and gives each one its own flag. Because this runs in
                 ' Finally, the converter starts even if copying failed and whatever .bmp files are
                 ' already there get packed. The Move further down expects skin.mbm in the startup
-                ' folder.
+                ' folder, so bmconv runs there.
+                ChDir(Application.StartupPath)
                 Call Shell("bmconv.exe skin.mbm /c16image0.bmp /8image1.bmp /c16image2.bmp /8image3.bmp /c16image4.bmp /8image5.bmp /c16image6.bmp /8image7.bmp /c16image8.bmp /8image9.bmp /c16image10.bmp /8image11.bmp /c16image12.bmp /8image13.bmp /c16image14.bmp /8image15.bmp /c16image16.bmp /8image17.bmp /c16image18.bmp /c16image19.bmp /c16image20.bmp /c16image21.bmp /c16image22.bmp /c16image23.bmp /c16image24.bmp /c16image25.bmp /c4image26.bmp /c4image27.bmp /c16image28.bmp /c16image29.bmp /c4image30.bmp /c4image31.bmp /c4image32.bmp /c4image33.bmp /c4image34.bmp /c4image35.bmp /c16image36.bmp /8image37.bmp /c16image38.bmp /8image39.bmp /c16image40.bmp /8image41.bmp /c16image42.bmp /8image43.bmp /c16image44.bmp /8image45.bmp /c16image46.bmp /8image47.bmp /c16image48.bmp /8image49.bmp /c16image50.bmp /8image51.bmp /c16image52.bmp /8image53.bmp /c16image54.bmp /8image55.bmp /c16image56.bmp /8image57.bmp /c16image58.bmp /8image59.bmp /c16image60.bmp /8image61.bmp /c16image62.bmp /8image63.bmp /c16image64.bmp /c8image65.bmp /c16image66.bmp /c16image67.bmp /c16image68.bmp /c16image69.bmp /8image70.bmp /c16image71.bmp /c16image72.bmp /c8image73.bmp /c16image74.bmp /c8image75.bmp /c16image76.bmp /c8image77.bmp /c16image78.bmp /8image79.bmp /c16image80.bmp /8image81.bmp /c16image82.bmp /c8image83.bmp", AppWinStyle.Hide)
             End Try
 

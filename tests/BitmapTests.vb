@@ -8,11 +8,11 @@ Public Class BitmapTests
         ClearTestFolder()
     End Sub
 
-    ' The program runs bmconv in its own folder, which is its working folder; under the test host
-    ' that folder is the host's.
-    Private Shared Sub InProgramFolder(job As Action)
+    ' The program runs bmconv in its own folder, under the test host the host's, whatever folder it
+    ' was started in.
+    Private Shared Sub StartedElsewhere(job As Action)
         Dim before = Environment.CurrentDirectory
-        Environment.CurrentDirectory = Application.StartupPath
+        Environment.CurrentDirectory = TestFolder
         Try
             job()
         Finally
@@ -39,18 +39,20 @@ Public Class BitmapTests
     End Sub
 
     <Fact>
-    Public Sub ExportedBitmapsComeBackByImport()
+    Public Sub ExportedBitmapsComeBackByImportIntoAProjectAndAreSaved()
         Dim mbm = Path.Combine(TestFolder, "skin.mbm")
-        Dim configuration = Path.Combine(TestFolder, "skin.skn")
-        InProgramFolder(
+        Dim archive = Path.Combine(TestFolder, "skin.7z")
+        StartedElsewhere(
             Sub()
                 Using form = ShownForm()
                     form.NewToolStripMenuItem.PerformClick()
+                    Using New Dialogs(archive)
+                        form.SaveAsToolStripMenuItem.PerformClick()
+                    End Using
                     Using marked As New Bitmap(5, 6)
                         marked.SetPixel(2, 3, Color.Red)
                         marked.Save(Path.Combine(ProjectDir, "image19.bmp"), Imaging.ImageFormat.Bmp)
                     End Using
-                    File.WriteAllText(configuration, form.TextEditor.Text)
                     CloseConverterWhenItRuns()
                     Using dialogs As New Dialogs(mbm, "OK")
                         form.ExportBitmapsToolStripMenuItem.PerformClick()
@@ -60,11 +62,14 @@ Public Class BitmapTests
                     Assert.Empty(Directory.GetFiles(Application.StartupPath).Where(Function(f) f.EndsWith(".bmp") OrElse f.EndsWith("bmconv.exe")))
                     Assert.False(Directory.Exists(TempDir))
                 End Using
+            End Sub)
+        StartedElsewhere(
+            Sub()
                 Using form = ShownForm()
-                    Using New Dialogs(configuration)
+                    Using New Dialogs(archive)
                         form.OpenToolStripMenuItem.PerformClick()
                     End Using
-                    Assert.Empty(Directory.GetFiles(ProjectDir, "*.bmp"))
+                    Assert.NotEqual(New Size(5, 6), form.PictureBox19.Image.Size)
                     Using New Dialogs(mbm)
                         form.ImportBitmapsToolStripMenuItem.PerformClick()
                     End Using
@@ -72,6 +77,11 @@ Public Class BitmapTests
                     Assert.Equal(New Size(5, 6), form.PictureBox19.Image.Size)
                     Assert.Equal(Color.Red.ToArgb(), CType(form.PictureBox19.Image, Bitmap).GetPixel(2, 3).ToArgb())
                     Assert.Equal(New Size(320, 240), form.PictureBox18.Image.Size)
+                    form.SaveToolStripMenuItem.PerformClick()
+                End Using
+                Process.Start("7za", "e -y -o""" & TestFolder & """ """ & archive & """ image19.bmp").WaitForExit()
+                Using saved As New Bitmap(Path.Combine(TestFolder, "image19.bmp"))
+                    Assert.Equal(New Size(5, 6), saved.Size)
                 End Using
             End Sub)
     End Sub
