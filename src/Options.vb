@@ -45,8 +45,8 @@ Public Class Options
         Dim Editor, RAM As String
         Me.Width = 300
         Me.Height = 300
-        Me.Left = (Form1.Width / 2) - (Me.Width / 2)
-        Me.Top = (Form1.Height / 2) - (Me.Height / 2)
+        Me.Left = Form1.Left + (Form1.Width / 2) - (Me.Width / 2)
+        Me.Top = Form1.Top + (Form1.Height / 2) - (Me.Height / 2)
         Editor = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "Editor", Nothing)
         ' A missing value gives Nothing, which leaves the text box empty and the check box
         ' unchecked.
