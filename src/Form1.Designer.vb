@@ -42,7 +42,7 @@ Partial Class Form1
         Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem18 = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ModifiedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.Undo = New System.Windows.Forms.ToolStripMenuItem
         Me.Redo = New System.Windows.Forms.ToolStripMenuItem
@@ -150,7 +150,7 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem, Me.ToolStripMenuItem6})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem, Me.ModifiedToolStripMenuItem})
         Me.MenuStrip1.Name = "MenuStrip1"
         '
         'FileToolStripMenuItem
@@ -275,12 +275,12 @@ Partial Class Form1
         Me.ToolStripMenuItem18.Name = "ToolStripMenuItem18"
         Me.ToolStripMenuItem18.Text = "&About..."
         '
-        'ToolStripMenuItem6
+        'ModifiedToolStripMenuItem
         '
-        Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
-        Me.ToolStripMenuItem6.Text = "Modified"
-        Me.ToolStripMenuItem6.Enabled = False
-        Me.ToolStripMenuItem6.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ModifiedToolStripMenuItem.Name = "ModifiedToolStripMenuItem"
+        Me.ModifiedToolStripMenuItem.Text = "Modified"
+        Me.ModifiedToolStripMenuItem.Enabled = False
+        Me.ModifiedToolStripMenuItem.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         '
         'ContextMenuStrip1
         '

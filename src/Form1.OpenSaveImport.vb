@@ -14,7 +14,7 @@ Partial Public Class Form1
     Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents TextEditor As System.Windows.Forms.TextBox
     Friend WithEvents TabControl As System.Windows.Forms.TabControl
-    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModifiedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Copy As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Xcoord As System.Windows.Forms.TextBox
     Friend WithEvents Ycoord As System.Windows.Forms.TextBox
@@ -84,7 +84,7 @@ Partial Public Class Form1
                     projectName = Path.GetFileNameWithoutExtension(openFileDialog1.FileName)
                     savedAs = openFileDialog1.FileName
                     FileName = Path.GetDirectoryName(openFileDialog1.FileName) & "\" & Path.GetFileNameWithoutExtension(openFileDialog1.FileName)
-                    ToolStripMenuItem6.Enabled = False
+                    ModifiedToolStripMenuItem.Enabled = False
                     project = False
                     placeBitmaps()
                 Case ".skn", ".txt" 'opens configs
@@ -96,7 +96,7 @@ Partial Public Class Form1
                     File.Copy(openFileDialog1.FileName, projectDir & "\skin.txt")
                     TextEditor.Text = IO.File.ReadAllText(projectDir & "\skin.txt")
                     projectName = Path.GetFileNameWithoutExtension(openFileDialog1.FileName)
-                    ToolStripMenuItem6.Enabled = False
+                    ModifiedToolStripMenuItem.Enabled = False
                     project = False
                 Case Else
                     MsgBox("Unknown file type.", MsgBoxStyle.Exclamation, Application.ProductName)
@@ -143,7 +143,7 @@ Partial Public Class Form1
             Directory.Delete(tempDir, True)
             ToolStripProgressBar1.Visible = False
             projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
-            ToolStripMenuItem6.Enabled = False
+            ModifiedToolStripMenuItem.Enabled = False
             project = False
         End If
     End Sub

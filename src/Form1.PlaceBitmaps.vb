@@ -468,7 +468,7 @@ Partial Public Class Form1
     ''' command to offer saving.
     ''' </summary>
     Private Sub TextEditor_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextEditor.TextChanged
-        ToolStripMenuItem6.Enabled = True
+        ModifiedToolStripMenuItem.Enabled = True
         project = True
         placeBitmaps()
     End Sub

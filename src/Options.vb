@@ -25,7 +25,7 @@ Public Class Options
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click
+    Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click
         Dim FileToOpen As Object, OpenFileDialog1 As OpenFileDialog
         OpenFileDialog1 = New OpenFileDialog()
         OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)

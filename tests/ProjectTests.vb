@@ -97,7 +97,7 @@ Public Class ProjectTests
                 form.OpenToolStripMenuItem.PerformClick()
             End Using
             Assert.EndsWith("# mine", form.TextEditor.Text)
-            Assert.False(form.ToolStripMenuItem6.Enabled)
+            Assert.False(form.ModifiedToolStripMenuItem.Enabled)
         End Using
     End Sub
 
