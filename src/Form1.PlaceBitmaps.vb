@@ -22,51 +22,46 @@ Partial Public Class Form1
 
         'move special bitmaps
 
-        Dim continuebmp As Boolean = False
 
 
         Dim i As Integer
-        Dim index As Integer
-        Dim golooping As Boolean
+        Dim stopLooping As Boolean
 
-        Dim location As Object = ""
-        location = "TTPodMain {"
+        Dim location As Object = "TTPodMain {"
 
-        Dim volLocation As Object = ""
-        Dim key As Object = ""
-        key = "Volume {"
+        Dim flipLocation As Object = ""
+        Dim key As Object = "Volume {"
         Dim closeKey As Object = "}"
         Dim posKey As Object = "Position "
-        index = 1
-        golooping = False
+        stopLooping = False
         ' Portrait reads the FlipOpen section and landscape reads the FlipClosed section.
         If Landscape = False Then
-            volLocation = "FlipOpen {"
+            flipLocation = "FlipOpen {"
         ElseIf Landscape = True Then
-            volLocation = "FlipClosed {"
+            flipLocation = "FlipClosed {"
         End If
 
         Try
             ' Each pass places one control, then moves key along the fixed chain from Volume to
             ' Analyzer. Every pass searches the whole text again from the start. The first missing
-            ' section, brace or Position line sets golooping and stops the loop, so every later
+            ' section, brace or Position line sets stopLooping and stops the loop, so every later
             ' control keeps its previous position.
-            While (i < 100) And (golooping = False)
+            While (i < 100) And (stopLooping = False)
 
                 Dim locationSearch = InStr(TextEditor.Text, location)
                 If locationSearch Then
                     Dim start = TextEditor.Text.Substring(locationSearch, (TextEditor.Text.Length - locationSearch))
 
 
-                    Dim volLocationSearch = InStr(start, volLocation)   'searches for Master Keyword location first
+                    Dim flipLocationSearch = InStr(start, flipLocation)   'searches for Master Keyword location first
 
-                    If volLocationSearch Then
-                        Dim startVol = start.Substring(volLocationSearch + Len(volLocation), (start.Length - volLocationSearch) - Len(volLocation))
+                    If flipLocationSearch Then
+                        Dim startFlip = start.Substring(flipLocationSearch + Len(flipLocation), (start.Length - flipLocationSearch) - Len(flipLocation))
 
                         ' The key is searched from the FlipOpen/FlipClosed section to the end of
                         ' the text, not only inside that section, so the first match anywhere
                         ' after it is used.
-                        Dim Key_Search = InStr(startVol, key)
+                        Dim Key_Search = InStr(startFlip, key)
 
                         If Key_Search Then
 
@@ -75,7 +70,7 @@ Partial Public Class Form1
                             ' For "Volume {" (8 chars) found at position 3, the match fills
                             ' indexes 2 to 9 and the cut starts at 11. The length term keeps the
                             ' cut running to the end of the text.
-                            Dim startKey = startVol.Substring(Key_Search + Len(key), (startVol.Length - Key_Search) - Len(key))
+                            Dim startKey = startFlip.Substring(Key_Search + Len(key), (startFlip.Length - Key_Search) - Len(key))
 
                             Dim Close_Search = InStr(startKey, closeKey)
 
@@ -84,17 +79,17 @@ Partial Public Class Form1
                                 ' Close_Search minus one is the 0-based index of the first "}", so
                                 ' the body ends at the first closing brace after the key. Position
                                 ' must come before any nested block closes.
-                                Dim Vol_Cut = startKey.Substring(0, Close_Search - Len(closeKey))
+                                Dim Key_Cut = startKey.Substring(0, Close_Search - Len(closeKey))
 
 
-                                Dim Position_Search = InStr(Vol_Cut, posKey)
+                                Dim Position_Search = InStr(Key_Cut, posKey)
                                 If Position_Search Then
 
                                     ' This cut starts just after "Position " (9 chars) and runs
                                     ' to the end of the block body. The Position line must end
                                     ' with a line break; otherwise the next IndexOf gives -1,
                                     ' Substring throws, and the catch ends the pass.
-                                    Dim Pos_Cut = Vol_Cut.Substring(Position_Search + Len(posKey) - 1, (Vol_Cut.Length - Position_Search) - Len(posKey) + 1)
+                                    Dim Pos_Cut = Key_Cut.Substring(Position_Search + Len(posKey) - 1, (Key_Cut.Length - Position_Search) - Len(posKey) + 1)
 
 
                                     Dim Data As String = Pos_Cut.Substring(0, Pos_Cut.IndexOf(Environment.NewLine))
@@ -408,37 +403,37 @@ Partial Public Class Form1
                                         mcH = Nothing
 
 
-                                        golooping = True
+                                        stopLooping = True
 
 
                                     Else
-                                        golooping = True
+                                        stopLooping = True
 
                                     End If
 
                                 Else
-                                    golooping = True
+                                    stopLooping = True
 
                                 End If
 
                             Else
-                                golooping = True
+                                stopLooping = True
 
                             End If
 
                         Else
-                            golooping = True
+                            stopLooping = True
 
                         End If
 
 
                     Else
-                        golooping = True
+                        stopLooping = True
 
                     End If
 
                 Else
-                    golooping = True
+                    stopLooping = True
 
                 End If
 
@@ -454,7 +449,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' Any parse or conversion error lands here. It is written to DevEditor rather than
             ' shown in a message box, and placement stops at the failing key.
-            golooping = True
+            stopLooping = True
             DevEditor.AppendText("¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨" & Environment.NewLine & "ERROR: " & ex.Message() & Environment.NewLine & "¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨¨" & Environment.NewLine)
         End Try
     End Sub
