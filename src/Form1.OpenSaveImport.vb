@@ -9,7 +9,6 @@ Partial Public Class Form1
     Dim projectName As String
     Dim saveFileDialog1 As New SaveFileDialog
     Dim savedAs As String
-    Dim opened As String
 
     Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents TextEditor As System.Windows.Forms.TextBox
@@ -49,7 +48,6 @@ Partial Public Class Form1
                 LoadImages()
                 Call enableMenuItems()
                 Me.Text = openFileDialog1.FileName & " - " & Application.ProductName
-                opened = openFileDialog1.FileName
             End Try
 
             Select Case Path.GetExtension(openFileDialog1.FileName)

@@ -9,10 +9,9 @@ Partial Public Class Form1
     Friend ImgEditor As String
     Dim HoldLeft, HoldTop, OffLeft, OffTop, Xpos, Ypos As Integer
     Dim fs As FileStream
-    Dim msg, title, string1 As String
+    Dim msg, title As String
     Dim style As MsgBoxStyle
     Dim response As MsgBoxResult
-    Dim Selected As New Control
 
     ''' <summary>
     ''' Sets the project folders and restores the editor, window, orientation and view options
@@ -65,7 +64,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseMove, PictureBox9.MouseMove, PictureBox8.MouseMove, PictureBox7.MouseMove, PictureBox6.MouseMove, PictureBox5.MouseMove, PictureBox4.MouseMove, PictureBox3.MouseMove, PictureBox2.MouseMove, PictureBox1.MouseMove, PictureBox11.MouseMove, PictureBox12.MouseMove, PictureBox13.MouseMove, PictureBox14.MouseMove, PictureBox15.MouseMove, PictureBox16.MouseMove, PictureBox17.MouseMove, PictureBox26.MouseMove, PictureBox27.MouseMove, PictureBox28.MouseMove, PictureBox29.MouseMove, PictureBox30.MouseMove, PictureBox31.MouseMove, PictureBox32.MouseMove, PictureBox33.MouseMove, PictureBox34.MouseMove, PictureBox35.MouseMove, PictureBox36.MouseMove, PictureBox37.MouseMove, PictureBox38.MouseMove, PictureBox39.MouseMove, PictureBox40.MouseMove, PictureBox41.MouseMove, PictureBox42.MouseMove, PictureBox43.MouseMove, PictureBox44.MouseMove, PictureBox45.MouseMove, PictureBox46.MouseMove, PictureBox47.MouseMove, PictureBox48.MouseMove, PictureBox49.MouseMove, PictureBox50.MouseMove, PictureBox51.MouseMove, PictureBox52.MouseMove, PictureBox53.MouseMove, PictureBox54.MouseMove, PictureBox55.MouseMove, PictureBox56.MouseMove, PictureBox57.MouseMove, PictureBox58.MouseMove, PictureBox59.MouseMove, PictureBox60.MouseMove, PictureBox61.MouseMove, PictureBox62.MouseMove, PictureBox63.MouseMove, PictureBox64.MouseMove, PictureBox65.MouseMove, PictureBox66.MouseMove, PictureBox67.MouseMove, PictureBox68.MouseMove, PictureBox69.MouseMove, PictureBox70.MouseMove, PictureBox71.MouseMove, PictureBox72.MouseMove, PictureBox73.MouseMove, PictureBox74.MouseMove, PictureBox75.MouseMove, PictureBox76.MouseMove, PictureBox77.MouseMove, PictureBox78.MouseMove, PictureBox79.MouseMove, PictureBox80.MouseMove, PictureBox81.MouseMove, PictureBox82.MouseMove, PictureBox83.MouseMove, PictureBox84.MouseMove
-        string1 = sender.Name
         If Go = True Then
 
             ' MousePosition is in screen coordinates and Me.Left/Top is the window's outer edge,
@@ -86,7 +84,6 @@ Partial Public Class Form1
 
             sender.Left = HoldLeft - OffLeft
             sender.Top = HoldTop - OffTop
-            Selected.Name = sender.Name
             ' These show Xpos/Ypos as they were before this move, because the new values are
             ' computed below.
             Xcoord.Text = Xpos
@@ -220,8 +217,6 @@ Partial Public Class Form1
 
     Public Sub BmpCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BmpCombo.SelectedIndexChanged
         Dim bmpFile As String
-        Dim bmpIndex As Object
-        bmpIndex = BmpCombo.SelectedText.ToLower
         project = True 'Makes sure the Store file isn't set to C:\Program Files\Some Editor\program.exe for example.
         ModifiedToolStripMenuItem.Enabled = True
         If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "Editor", Nothing) IsNot Nothing Then
@@ -408,7 +403,6 @@ Partial Public Class Form1
                 savedAs = saveFileDialog1.FileName
                 ModifiedToolStripMenuItem.Enabled = False
                 Me.Text = savedAs & " - " & Application.ProductName
-                ModifiedToolStripMenuItem.Enabled = False
                 ' skin.ini is refreshed before compressing so the archive holds the current text.
                 File.WriteAllText(projectDir & "\skin.ini", TextEditor.Text) 'Overwrite the skin.ini
                 ' The extension comparison is case-sensitive, so ".TTPROJ" falls through to the
@@ -444,8 +438,6 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Visible = False
                     projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
                     FileName = Path.GetDirectoryName(saveFileDialog1.FileName) & "\" & Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
-                    projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)
-                    savedAs = saveFileDialog1.FileName
                 ElseIf Path.GetExtension(saveFileDialog1.FileName) = ".skn" Or Path.GetExtension(saveFileDialog1.FileName) = ".ini" Then 'Only 7-Zip for now.
                     File.Copy(projectDir & "\skin.ini", saveFileDialog1.FileName, True)
                     projectName = Path.GetFileNameWithoutExtension(saveFileDialog1.FileName)

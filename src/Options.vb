@@ -26,13 +26,12 @@ Public Class Options
     End Sub
 
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click
-        Dim FileToOpen As Object, OpenFileDialog1 As OpenFileDialog
+        Dim OpenFileDialog1 As OpenFileDialog
         OpenFileDialog1 = New OpenFileDialog()
         OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
         OpenFileDialog1.Filter = "Programs (*.exe)|*.exe"
         OpenFileDialog1.FilterIndex = 2
         OpenFileDialog1.RestoreDirectory = True
-        FileToOpen = OpenFileDialog1.FileName
 
         'Call the ShowDialog method to show the dialog box.
         Dim UserClickedOK As Boolean = (OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK)
@@ -42,7 +41,7 @@ Public Class Options
     End Sub
 
     Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim Editor, RAM As String
+        Dim Editor, RunAsMaximized As String
         Me.Width = 300
         Me.Height = 300
         Me.Left = Form1.Left + (Form1.Width / 2) - (Me.Width / 2)
@@ -50,9 +49,9 @@ Public Class Options
         Editor = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "Editor", Nothing)
         ' A missing value gives Nothing, which leaves the text box empty and the check box
         ' unchecked.
-        RAM = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "RunAsMaximized", Nothing)
+        RunAsMaximized = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TTPod Skin Editor", "RunAsMaximized", Nothing)
         BmpEditor.Text = Editor
-        If RAM = "1" Then
+        If RunAsMaximized = "1" Then
             CheckBox1.Checked = True
         End If
     End Sub
