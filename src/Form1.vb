@@ -252,7 +252,7 @@ Partial Public Class Form1
     Public Sub newProject()
         Try
             DevEditor.AppendText("Initializing..." & Environment.NewLine & Environment.NewLine)
-            Dim pCollection, p, processName, found
+            Dim pCollection, p, processName, finished
             ' This deletes the whole current project folder, including any unsaved changes.
             If Directory.Exists(projectDir) Then Directory.Delete(projectDir, True)
             If Not Directory.Exists(projectDir) Then Directory.CreateDirectory(projectDir)
@@ -273,17 +273,17 @@ Partial Public Class Form1
             ' Extracts the template archive from resources into projectDir, overwriting without
             ' prompting.
             Shell("""" & tempDir & "\7za.exe"" e -y """ & tempDir & "\new.ttproj"" -o" & """" & projectDir & """", AppWinStyle.Hide)
-            found = False
+            finished = False
             pCollection = GetObject("winmgmts://.")
             ' Shell returns at once, so this polls the WMI process list until no process named
             ' 7za.exe remains. Any 7za.exe on the machine, even an unrelated one, keeps the loop
             ' going, and it has no timeout or pause between queries.
-            While found = False
+            While finished = False
                 p = pCollection.ExecQuery("Select * from win32_Process")
-                found = True
+                finished = True
                 For Each processName In p
                     If UCase(processName.Name) = UCase("7za.exe") Then
-                        found = False
+                        finished = False
                     End If
                 Next
             End While
@@ -383,7 +383,7 @@ Partial Public Class Form1
         saveFileDialog1.Filter = "TTPod skin project (*.ttproj)|*.ttproj|TTPod skin configuration (*.skn)|*.skn|All files (*.*)|*.*"
         saveFileDialog1.FilterIndex = 1
         saveFileDialog1.RestoreDirectory = True
-        Dim pCollection, p, pName, found, pTimer
+        Dim pCollection, p, pName, finished, progress
 
         If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Try
@@ -416,21 +416,21 @@ Partial Public Class Form1
                     FileName = saveFileDialog1.FileName
                     File.Copy(FileName, tempDir & "\temp.7z", True)
                     Shell("""" & tempDir & "\7za.exe"" a -t7z -mx9 -y -mm=Deflate -mx9 -mfb=128 -mpass=10 " & """" & tempDir & "\" & Path.GetFileNameWithoutExtension(saveFileDialog1.FileName) & ".7z" & """ """ & projectDir & "\*""", AppWinStyle.Hide)
-                    found = False
+                    finished = False
                     pCollection = GetObject("winmgmts://.")
-                    pTimer = 0
-                    ' Same wait as in newProject. pTimer grows by 0.1 per poll, and the bar only
+                    progress = 0
+                    ' Same wait as in newProject. progress grows by 0.1 per poll, and the bar only
                     ' advances while it is under 100.
-                    While found = False
+                    While finished = False
                         p = pCollection.ExecQuery("Select * from win32_Process")
-                        found = True
+                        finished = True
                         For Each pName In p
                             If UCase(pName.Name) = UCase("7za.exe") Then
-                                found = False
+                                finished = False
                             End If
                         Next
-                        pTimer += 0.1
-                        If pTimer < 100 Then ToolStripProgressBar1.Increment(pTimer)
+                        progress += 0.1
+                        If progress < 100 Then ToolStripProgressBar1.Increment(progress)
                     End While
                     If File.Exists(FileName) Then File.Delete(FileName)
                     File.Copy(tempDir & "\" & Path.GetFileNameWithoutExtension(saveFileDialog1.FileName) & ".7z", FileName, True)
